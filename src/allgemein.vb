@@ -122,12 +122,10 @@ Module Allgemein
 
     ' Defaults f. Pfad u.ä.
     vini_datei = xprogName + class_h.programm_datei + ".ini"  ' vollständiger Pfad zur ini-Datei
-    ' vverzeichnis is only assigned here, from the program directory, when no INI file exists.
+    ' vverzeichnis is the program directory, whether or not an INI file exists.
     ' The rules folder and the backup directory are later built from it by plain concatenation,
     ' so it must end in a backslash.
-    If Not class_h_file.exists(vini_datei) Then
-      vverzeichnis = xprogName
-    End If
+    vverzeichnis = xprogName
 
     ' main sets v_db_typ to 0, so neither branch runs and no INI value is read.
     Select Case v_db_typ
@@ -201,7 +199,7 @@ Ende:
       v_computer_dir = IO.Directory.GetParent(v_computer_dir).ToString
       For Each x As String In IO.Directory.GetDirectories(v_computer_dir)
 
-        v_item = Replace(x, v_computer_dir + "\", "")
+        v_item = Replace(x, v_computer_dir + IO.Path.DirectorySeparatorChar, "")
 
         ' Built-in and service profile folders are left out. The match is exact and
         ' case-sensitive, so a folder such as "default" would still be listed.

@@ -556,6 +556,29 @@ Public Class start
         End If
     End Sub
 
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Dim vd As New FolderBrowserDialog
+        With vd
+            If Allgemein.vlanguage = "de" Then
+                .Description = "Windows Verzeichnis wählen (Offline)"
+            Else
+                .Description = "Select Windows directory (Offline)"
+            End If
+
+            .ShowNewFolderButton = False
+            Try
+                .RootFolder = Environment.SpecialFolder.MyComputer
+                .SelectedPath = backup_offline_windir.Text
+            Catch ex As Exception
+
+            End Try
+
+        End With
+        If vd.ShowDialog = Windows.Forms.DialogResult.OK Then
+            backup_offline_windir.Text = vd.SelectedPath
+        End If
+    End Sub
+
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim vd As New FolderBrowserDialog
         With vd
@@ -1046,7 +1069,7 @@ Public Class start
                     vtext = sr.ReadLine()
                     If vstart Then
                         If vtext = "" Then Exit While
-                        Allgemein.fi.Users.Items.Add(Trim(vtext))
+                        Allgemein.fi.Drives.Items.Add(Trim(vtext))
                     End If
                     If vtext.EndsWith("Drives:") Then
                         vstart = True
@@ -1065,7 +1088,7 @@ Public Class start
                         ' Same comma rule as restore_user_fill. A line without a comma throws and
                         ' ends the read with the error status.
                         vuser = Microsoft.VisualBasic.Left(vtext, InStr(vtext, ",") - 1)
-                        Allgemein.fi.Drives.Items.Add(Trim(vuser))
+                        Allgemein.fi.Users.Items.Add(Trim(vuser))
                     End If
                     If vtext.EndsWith("Users:") Then
                         vstart = True
@@ -1110,10 +1133,11 @@ Public Class start
     End Sub
 
     ''' <summary>
-    ''' Runs on the UI thread every 30 s (Interval 30000). It reads vdauer_sekunden but does not
-    ''' change it, and the text is in the current language.
+    ''' Runs on the UI thread every 30 s (Interval 30000). It advances vdauer_sekunden by the
+    ''' interval, and the text is in the current language.
     ''' </summary>
     Private Sub Timer_Fortschritt_Tick(sender As Object, e As EventArgs) Handles Timer_Fortschritt.Tick
+        Allgemein.vdauer_sekunden = Allgemein.vdauer_sekunden + Timer_Fortschritt.Interval \ 1000
         Dim vverzeichnis As String
         vverzeichnis = Allgemein.f.backup_directory.Text
         If Microsoft.VisualBasic.Right(vverzeichnis, 1) <> "\" Then vverzeichnis = vverzeichnis & "\"
