@@ -48,10 +48,10 @@ Public Class class_h
             vproc.StartInfo.UseShellExecute = False
             If xhidden Then vproc.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
             vproc.Start()
-            While Not vproc.HasExited
-                Application.DoEvents()
+            Do
                 Threading.Thread.Sleep(50)
-            End While
+                Application.DoEvents()
+            Loop Until vproc.HasExited
             vproc.Dispose()
         Catch ex As Exception
             error_description = ex.Message
@@ -105,7 +105,26 @@ Public Class class_h_environment
 
     ''' <summary>How many processes of that name run.</summary>
     Public Shared Function Process_is_running(ByVal xname As String) As Integer
-        Return Process.GetProcessesByName(xname).Length
+        Dim vanzahl As Integer = Process.GetProcessesByName(xname).Length
+        ' Under Mono the process of a program bears the runtime's name ("mono", "mono-sgen"): it is
+        ' counted by the program file on its command line.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            For Each xproc As Process In Process.GetProcesses()
+                Try
+                    If xproc.ProcessName.StartsWith("mono") Then
+                        For Each xarg As String In IO.File.ReadAllText("/proc/" & xproc.Id & "/cmdline").Split(ChrW(0))
+                            If LCase(IO.Path.GetFileName(xarg)) = LCase(xname & ".exe") Then
+                                vanzahl = vanzahl + 1
+                                Exit For
+                            End If
+                        Next
+                    End If
+                Catch ex As Exception
+                    ' the process has ended meanwhile
+                End Try
+            Next
+        End If
+        Return vanzahl
     End Function
 
     Public Shared Function EnvironmentVariable(ByVal xname As String) As String

@@ -1314,6 +1314,12 @@ Public Class start
         End Try
     End Sub
 
+    Private Sub Rules_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles Rules.DataBindingComplete
+        ' Mono builds the columns anew when the Rules tab is first shown, so their settings are made again.
+        Dim vgrp As USMT_GUI.Class_usmt_gui = New USMT_GUI.Class_usmt_gui
+        vgrp.Rules_view()
+    End Sub
+
     Private Sub Rules_CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Rules.CellMouseEnter
         Try
             ' Hovering over the row header gives column index -1; Columns(-1) then throws, and the

@@ -13,7 +13,15 @@ Public Class BackupTests
     <Fact>
     Sub Backup_runs_scanstate_and_reports_its_log()
         Dim vstore As String = Programm.Ordner_neu("backup")
-        Dim vtexte = Sichern(vstore)
+        ' The progress timer ticks while scanstate runs: the status line shows it.
+        Allgemein.f.Timer_Fortschritt.Interval = 10
+        Dim vtexte As List(Of String)
+        Try
+            vtexte = Sichern(vstore)
+        Finally
+            Allgemein.f.Timer_Fortschritt.Interval = 30000
+        End Try
+        Assert.StartsWith("Progress: ", Allgemein.f.Status.Text)
         Assert.Equal("Backup completed, no errors occurred.", vtexte(2))
         Assert.Equal("Should the log '" & vstore & "\scan.log' be displayed?", vtexte(3))
         Dim vlog As String = IO.File.ReadAllText(vstore & "/scan.log")

@@ -3,6 +3,8 @@ Public Class RulesTests
     <Fact>
     Sub Only_ticked_rules_reach_the_command_lines()
         Dim f = Programm.Bereit()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Assert.False(f.Rules.Columns("ID").Visible)
         f.backup_directory.Text = "/st"
         f.restore_directory.Text = "/st"
         f.Rules("aktiv", 1).Value = False

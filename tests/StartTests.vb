@@ -21,6 +21,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Sub A_second_start_says_the_program_is_already_running()
+        Programm.Bereit()
+        Dim vprozesse As New List(Of Process)
+        Try
+            For i = 1 To 2
+                vprozesse.Add(Process.Start(New ProcessStartInfo("mono", """" & GetType(start).Assembly.Location & """") With {.UseShellExecute = False}))
+            Next
+            Using vantworten As New Antworten()
+                Assert.False(Allgemein.start_01())
+                Assert.Equal({"The Program is already running."}, vantworten.Texte)
+            End Using
+        Finally
+            vprozesse.ForEach(Sub(x) x.Kill())
+        End Try
+    End Sub
+
+    <Fact>
     Sub Start_beside_an_INI_file_keeps_the_program_folder()
         Programm.Bereit()
         Dim vini As String = Programm.Ordner & "USMTGUI.ini"
