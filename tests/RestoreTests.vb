@@ -94,6 +94,9 @@ USMT Completed
     <Fact>
     Sub Info_window_shows_the_scan_log()
         Dim f = Programm.Bereit()
+        f.restore_directory.Text = ""
+        Programm.Klick(f.restore_info)
+        Assert.Equal("No directory was selected.", f.Status.Text)
         f.restore_directory.Text = Programm.Ordner_neu("leer")
         Programm.Klick(f.restore_info)
         Assert.Equal("The file '" & f.restore_directory.Text & "\scan.log' does not exist.", f.Status.Text)
