@@ -40,10 +40,9 @@ Public Class class_h
         Try
             Dim vproc As New Process
             vproc.StartInfo.FileName = xprogramm
-            vproc.StartInfo.Arguments = xarguments
             ' Mono splits the arguments like a Unix shell, where a backslash escapes the next
             ' character: doubled, each one reaches the program as it does on Windows.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then vproc.StartInfo.Arguments = Replace(xarguments, "\", "\\")
+            vproc.StartInfo.Arguments = If(Environment.OSVersion.Platform = PlatformID.Unix, Replace(xarguments, "\", "\\"), xarguments)
             vproc.StartInfo.WorkingDirectory = IO.Path.GetFullPath(xworkingdirectory)
             vproc.StartInfo.UseShellExecute = False
             If xhidden Then vproc.StartInfo.WindowStyle = ProcessWindowStyle.Hidden

@@ -35,13 +35,14 @@ Module usmt_stub
 
         Dim vzeilen As New List(Of String)
         Dim vfehler As New List(Of String)
-        vzeilen.Add("USMT Started at " & Now.ToString("yyyy-MM-dd HH:mm:ss"))
+        Dim vzeit As String = Now.ToString("yyyy-MM-dd HH:mm:ss")
+        vzeilen.Add("USMT Started at " & vzeit)
         vzeilen.Add("Computer name: " & Environment.MachineName)
         vzeilen.Add("OS version: " & Environment.OSVersion.ToString)
         vzeilen.Add("Language: " & Globalization.CultureInfo.CurrentCulture.Name)
         vzeilen.Add("Architecture: " & IO.Path.GetFileName(IO.Path.GetDirectoryName(vprogramm)))
         For Each xrule As String In vrules
-            If Not IO.File.Exists(IO.Path.GetFullPath(xrule)) Then vfehler.Add(Now.ToString("yyyy-MM-dd HH:mm:ss") & ", Error  Rule file not found: " & xrule)
+            If Not IO.File.Exists(IO.Path.GetFullPath(xrule)) Then vfehler.Add(vzeit & ", Error  Rule file not found: " & xrule)
         Next
 
         Dim vmig As String = IO.Path.Combine(vstore, "USMT", "USMT.mig")
@@ -53,9 +54,11 @@ Module usmt_stub
                 If xdrive.IsReady Then vzeilen.Add(xdrive.Name & ", " & xdrive.DriveType.ToString & ", " & xdrive.TotalSize & " Bytes")
             Next
             vzeilen.Add("")
+            ' The profile root is USERPROFILE's parent folder, as USMTGUI reads it.
             Dim vprofile As String = Environment.GetEnvironmentVariable("USERPROFILE")
-            If vprofile <> "" AndAlso IO.Directory.Exists(IO.Path.GetDirectoryName(vprofile)) Then
-                For Each xdir As String In IO.Directory.GetDirectories(IO.Path.GetDirectoryName(vprofile))
+            If vprofile <> "" Then vprofile = IO.Path.GetDirectoryName(vprofile)
+            If vprofile <> "" AndAlso IO.Directory.Exists(vprofile) Then
+                For Each xdir As String In IO.Directory.GetDirectories(vprofile)
                     vuser.Add(Environment.UserDomainName & "\" & IO.Path.GetFileName(xdir) & ", " & xdir)
                 Next
             End If
@@ -65,7 +68,7 @@ Module usmt_stub
             Next
         Else
             vgelesen = False
-            vfehler.Add(Now.ToString("yyyy-MM-dd HH:mm:ss") & ", Error  Store not found: " & vmig)
+            vfehler.Add(vzeit & ", Error  Store not found: " & vmig)
         End If
 
         ' /ue:*\* leaves out every user; /ui: takes back those whose name fits (user, DOMAIN\user, DOMAIN\*).
