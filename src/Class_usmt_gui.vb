@@ -193,7 +193,8 @@ Public Class Class_usmt_gui
     End Sub
 
     ''' <summary>
-    ''' Returns True only when scanstate.exe is found directly in vverzeichnis.
+    ''' Returns True only when scanstate.exe is found in the x86\ or amd64\ folder of vverzeichnis
+    ''' that backup_x86 picks.
     ''' </summary>
     Function programm_backup_exists() As Boolean
         Dim xpfad = vverzeichnis
@@ -203,7 +204,7 @@ Public Class Class_usmt_gui
         Else
             xpfad = xpfad & "amd64\"
         End If
-        xscanstate = vverzeichnis & "scanstate.exe"
+        xscanstate = xpfad & "scanstate.exe"
         Try
             ' If the check throws, the tool counts as not installed instead of the error being
             ' passed on.
@@ -215,7 +216,8 @@ Public Class Class_usmt_gui
     End Function
 
     ''' <summary>
-    ''' Returns True only when scanstate.exe is found directly in vverzeichnis.
+    ''' Returns True only when loadstate.exe is found in the x86\ or amd64\ folder of vverzeichnis
+    ''' that restore_x86 picks.
     ''' </summary>
     Function programm_restore_exists() As Boolean
         Dim xpfad = vverzeichnis
@@ -225,7 +227,7 @@ Public Class Class_usmt_gui
         Else
             xpfad = xpfad & "amd64\"
         End If
-        xscanstate = vverzeichnis & "scanstate.exe"
+        xscanstate = xpfad & "loadstate.exe"
         Try
             ' If the check throws, the tool counts as not installed instead of the error being
             ' passed on.

@@ -620,9 +620,10 @@ Public Class start
             If Not vlogdatei.EndsWith("\") Then vlogdatei = vlogdatei & "\"
             vlogdatei = vlogdatei & "scan.log"
             If class_h_file.exists(vlogdatei) = False Then Exit Sub
+            Dim vfs As FileStream = Nothing
             Try
                 Dim vtext As String
-                Dim vfs As FileStream = New FileStream(vlogdatei, FileMode.Open, FileAccess.Read, FileShare.Read)
+                vfs = New FileStream(vlogdatei, FileMode.Open, FileAccess.Read, FileShare.Read)
                 Dim sr As StreamReader = New StreamReader(vfs, System.Text.Encoding.Default)
                 Dim vstart As Boolean = False
                 While sr.Peek <> -1
@@ -644,6 +645,7 @@ Public Class start
                 vfs.Close()
             Catch ex As Exception
                 ' Datei ist gesperrt
+                If vfs IsNot Nothing Then vfs.Close()
             End Try
         Catch ex As Exception
 
@@ -864,9 +866,9 @@ Public Class start
             vgrp.status(vmsg, True)
             Exit Sub
         End If
-        ' Same staleness rule as for backup. load.log is not deleted beforehand, so this check
-        ' alone tells an old log from a new one.
-        If IO.File.GetLastAccessTime(vlogdatei) < vsaved_at Then
+        ' load.log is not deleted beforehand, so its write time alone tells an old log from a new
+        ' one.
+        If IO.File.GetLastWriteTime(vlogdatei) < vsaved_at Then
             If Allgemein.vlanguage = "de" Then
                 vmsg = "Die Logdatei '" & vlogdatei & "' ist nicht aktuell."
             Else
@@ -1020,15 +1022,19 @@ Public Class start
                 Exit Sub
             End If
 
-            ' An already loaded info form is reused, and its text fields are overwritten below.
+            ' An already loaded info form is reused: its text fields are overwritten below, and its
+            ' lists are emptied here.
             If Class_h_Form.isloaded("restore_info") = False Then
                 Allgemein.fi = New USMT_GUI.restore_info
             End If
+            Allgemein.fi.Drives.Items.Clear()
+            Allgemein.fi.Users.Items.Clear()
 
 
+            Dim vfs As FileStream = Nothing
             Try
                 Dim vtext As String
-                Dim vfs As FileStream = New FileStream(vlogdatei, FileMode.Open, FileAccess.Read, FileShare.Read)
+                vfs = New FileStream(vlogdatei, FileMode.Open, FileAccess.Read, FileShare.Read)
                 Dim sr As StreamReader = New StreamReader(vfs, System.Text.Encoding.Default)
                 Dim vstart As Boolean
                 While sr.Peek <> -1
@@ -1098,6 +1104,7 @@ Public Class start
                 sr.Close()
                 vfs.Close()
             Catch ex As Exception
+                If vfs IsNot Nothing Then vfs.Close()
                 If Allgemein.vlanguage = "de" Then
                     vgrp.status("Beim Einlesen der Datei '" & vlogdatei & "' ist ein Fehler aufgetreten (" & Err.Description & ").", True)
                 Else

@@ -62,4 +62,27 @@ Public Class PruefungenTests
         Assert.Equal("The directory '" & f.restore_directory.Text & "' does not exist.", f.Status.Text)
     End Sub
 
+    <Fact>
+    Sub Tool_checks_look_in_the_chosen_architecture_folder()
+        Dim f = Programm.Bereit()
+        Dim vordner As String = Programm.Ordner_neu("werkzeug") & "/"
+        IO.Directory.CreateDirectory(vordner & "x86")
+        IO.Directory.CreateDirectory(vordner & "amd64")
+        IO.File.WriteAllText(vordner & "x86/scanstate.exe", "")
+        IO.File.WriteAllText(vordner & "amd64/loadstate.exe", "")
+        Dim vgrp As New Class_usmt_gui
+        Try
+            Allgemein.vverzeichnis = vordner
+            f.backup_x86.Checked = True
+            Assert.True(vgrp.programm_backup_exists())
+            f.backup_x64.Checked = True
+            Assert.False(vgrp.programm_backup_exists())
+            Assert.True(vgrp.programm_restore_exists())
+            f.restore_x86.Checked = True
+            Assert.False(vgrp.programm_restore_exists())
+        Finally
+            Allgemein.vverzeichnis = Programm.Ordner
+        End Try
+    End Sub
+
 End Class

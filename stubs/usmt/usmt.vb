@@ -91,8 +91,6 @@ Module usmt_stub
         vzeilen.AddRange(vfehler)
         If vfehler.Count = 0 Then vzeilen.Add("No error in migration process is recorded.")
         If vgelesen Then vzeilen.Add("USMT Completed")
-        ' Written as a new file, so that its access time is that of this run.
-        IO.File.Delete(vlog)
         IO.File.WriteAllLines(vlog, vzeilen)
         Return vfehler.Count
     End Function
