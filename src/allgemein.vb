@@ -21,7 +21,7 @@ Module Allgemein
   Public dt_log As DataTable                ' DataTable für Logging
   Public dt_maps As DataTable              ' DataTable für Maps
   Public cl_al As New Class_Allgemein       ' Klasse mit allgemeinen Funktionen
-  Public cl_h As New class_h                ' Klasse mit allgemeinen Helper-Funktionen
+  Public cl_h As New Class_h                ' Klasse mit allgemeinen Helper-Funktionen
   Public voffset_schatten As Integer        ' Offset für die Anzeige des Schattens bei Fullscreen-Eingabemaske
   Public vini_datei As String               ' vollständiger Dateiname der INI-Datei
   Public vverzeichnis As String             ' Verzeichnis, in dem das Programm läuft
@@ -105,7 +105,7 @@ Module Allgemein
     Dim x0Function As Boolean = False
     Dim xprogName As String
 
-    xprogName = class_h.programm_verzeichnis
+    xprogName = Class_h.programm_verzeichnis
 
     ' Programm nur einmal gleichzeitig aufrufen!
     '-------------------------------------------
@@ -121,7 +121,7 @@ Module Allgemein
     End If
 
     ' Defaults f. Pfad u.ä.
-    vini_datei = xprogName + class_h.programm_datei + ".ini"  ' vollständiger Pfad zur ini-Datei
+    vini_datei = xprogName + Class_h.programm_datei + ".ini"  ' vollständiger Pfad zur ini-Datei
     ' vverzeichnis is the program directory, whether or not an INI file exists.
     ' The rules folder and the backup directory are later built from it by plain concatenation,
     ' so it must end in a backslash.
@@ -133,7 +133,7 @@ Module Allgemein
         '------------------
         ' Read settings
         '------------------
-        v_db_name = class_h.ini_einlesen(vini_datei, "Datenbank")
+        v_db_name = Class_h.ini_einlesen(vini_datei, "Datenbank")
         '------------------
         ' Check settings
         '------------------
@@ -148,10 +148,10 @@ Module Allgemein
         '--------------
         ' SQL-Server
         '--------------
-        v_db_server = class_h.ini_einlesen(vini_datei, "SQL_Server")
-        v_db_name = class_h.ini_einlesen(vini_datei, "SQL_DB")
-        v_db_user = class_h.ini_einlesen(vini_datei, "SQL_User")
-        v_db_pwd = class_h.ini_einlesen(vini_datei, "SQL_pwd")
+        v_db_server = Class_h.ini_einlesen(vini_datei, "SQL_Server")
+        v_db_name = Class_h.ini_einlesen(vini_datei, "SQL_DB")
+        v_db_user = Class_h.ini_einlesen(vini_datei, "SQL_User")
+        v_db_pwd = Class_h.ini_einlesen(vini_datei, "SQL_pwd")
 
         ' SQL-Server abfragen
         '---------------------
@@ -191,7 +191,7 @@ Ende:
     Dim v_computer As String = My.Computer.Name
     ' The parent of the current profile is taken as the profile root, for example
     ' "C:\Users\admin" gives "C:\Users". Each subfolder of it becomes a selectable user.
-    Dim v_computer_dir As String = class_h_environment.EnvironmentVariable("USERPROFILE")
+    Dim v_computer_dir As String = Class_h_environment.EnvironmentVariable("USERPROFILE")
     Dim v_item As String
     ' Any error here, such as a missing variable or a folder that can't be read, is swallowed.
     ' The combobox then keeps whatever was added before the failure.

@@ -665,7 +665,7 @@ Public Class start
         Try
             ' Major version 6 or higher is required. If the version cannot be read, the exception
             ' is ignored and the restore goes on.
-            If Class_h_environment.OSVersion.version.major < 6 Then
+            If Class_h_environment.OSVersion.Version.Major < 6 Then
                 If Allgemein.vlanguage = "de" Then
                     vgrp.status("Windows Vista oder höher erforderlich (Restore) .", True)
                 Else

@@ -4,7 +4,7 @@
 ''' shows the window. Bereit() puts the Backup and Restore tabs back to their designer defaults.
 ''' </summary>
 Module Programm
-    Public ReadOnly Ordner As String = class_h.programm_verzeichnis()
+    Public ReadOnly Ordner As String = Class_h.programm_verzeichnis()
     Public ReadOnly Profile As String = IO.Path.Combine(IO.Path.GetTempPath(), "usmtgui_test", "profile")
     Public Gestartet As Boolean
     Public Backup_Verzeichnis As String

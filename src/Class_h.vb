@@ -1,19 +1,19 @@
 ''' <summary>
 ''' Allgemeine Helper-Funktionen (Programm, INI-Datei, Zwischenablage, externe Programme).
 ''' </summary>
-Public Class class_h
+Public Class Class_h
 
     ''' <summary>Text of the last error (db_open, shell_run).</summary>
     Public Shared error_description As String = ""
 
     ''' <summary>The folder the program runs from, ending in "\".</summary>
     Public Shared Function programm_verzeichnis() As String
-        Return IO.Path.GetDirectoryName(GetType(class_h).Assembly.Location) & "\"
+        Return IO.Path.GetDirectoryName(GetType(Class_h).Assembly.Location) & "\"
     End Function
 
     ''' <summary>The program's own name, without extension (USMTGUI).</summary>
     Public Shared Function programm_datei() As String
-        Return GetType(class_h).Assembly.GetName().Name
+        Return GetType(Class_h).Assembly.GetName().Name
     End Function
 
     ''' <summary>The value of "xschluessel=value" in the INI file, "" when absent.</summary>
@@ -100,7 +100,7 @@ Public Class class_h_directory
 
 End Class
 
-Public Class class_h_environment
+Public Class Class_h_environment
 
     ''' <summary>How many processes of that name run.</summary>
     Public Shared Function Process_is_running(ByVal xname As String) As Integer
@@ -165,7 +165,7 @@ Public Class class_h_db
             Allgemein.v_db.Open()
             Return True
         Catch ex As Exception
-            class_h.error_description = ex.Message
+            Class_h.error_description = ex.Message
             Return False
         End Try
     End Function
