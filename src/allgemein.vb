@@ -364,10 +364,10 @@ Ende:
       ' Every file in the rules folder whose name ends in ".xml", in any case, is added as an
       ' active rule after the standard ones. Subfolders are not searched.
       For Each xfile In IO.Directory.GetFiles(vverzeichnis + "rules")
-        If LCase(Right(xfile.ToString, 4)) = ".xml" Then
+        If LCase(Right(xfile, 4)) = ".xml" Then
           x0row = dt_Rules.NewRow
           x0row.Item("aktiv") = True
-          x0row.Item("Datei") = xfile.ToString
+          x0row.Item("Datei") = xfile
           dt_Rules.Rows.Add(x0row)
         End If
       Next

@@ -307,8 +307,6 @@ Public Class start
         Class_h.shell_run(vprogramm, vparams, vworkingdirectory, False, Allgemein.vcaption)
         Allgemein.f.Timer_Fortschritt.Enabled = False
 
-        Dim vnow As Date = Now
-
         vmsg = ""
         If class_h_file.exists(vlogdatei) = False Then
             If Allgemein.vlanguage = "de" Then
@@ -444,7 +442,7 @@ Public Class start
             vanswer = MsgBox("Should the log '" & vlogdatei & "' be displayed?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Allgemein.vcaption)
         End If
         If vanswer = MsgBoxResult.No Then Exit Sub
-        Class_h.shell_run(System.Environment.SystemDirectory.ToString & "\notepad.exe", vlogdatei, vworkingdirectory, False, Allgemein.vcaption)
+        Class_h.shell_run(System.Environment.SystemDirectory & "\notepad.exe", vlogdatei, vworkingdirectory, False, Allgemein.vcaption)
 
     End Sub
 
@@ -460,11 +458,6 @@ Public Class start
         vproc.StartInfo.WorkingDirectory = Allgemein.vworkingdirectory
         vproc.Start()
         vproc.WaitForExit()
-        Try
-            Dim vexit As Integer = vproc.ExitCode
-        Catch ex As Exception
-
-        End Try
         vproc.Dispose()
 
 
@@ -852,7 +845,6 @@ Public Class start
         Dim vsaved_at As DateTime
         vsaved_at = Now
         Class_h.shell_run(vprogramm, vparams, vworkingdirectory, False, Allgemein.vcaption)
-        Dim vnow As Date = Now
 
         Dim vmsg As String
         vmsg = ""
@@ -948,7 +940,7 @@ Public Class start
         End If
         If vanswer = MsgBoxResult.No Then Exit Sub
 
-        Class_h.shell_run(System.Environment.SystemDirectory.ToString & "\notepad.exe", vlogdatei, vworkingdirectory, False, Allgemein.vcaption)
+        Class_h.shell_run(System.Environment.SystemDirectory & "\notepad.exe", vlogdatei, vworkingdirectory, False, Allgemein.vcaption)
 
     End Sub
 
@@ -1331,8 +1323,6 @@ Public Class start
         Try
             ' Hovering over the row header gives column index -1; Columns(-1) then throws, and the
             ' exception is swallowed.
-            Dim vrow As Integer = e.RowIndex
-            Dim vcol As Integer = e.ColumnIndex
             Dim vcolname As String
             vcolname = Rules.Columns(e.ColumnIndex).Name
             If vcolname = "aktiv" Then
