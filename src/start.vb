@@ -292,8 +292,8 @@ Public Class start
         vanswer = MsgBox("Soll das Backup nach '" & backup_directory.Text & "' gestartet werden?" & vbCrLf & vbCrLf & "Arguments: " & vparams, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Allgemein.vcaption)
         If vanswer = MsgBoxResult.No Then Exit Sub
 
-        ' Taken after the confirmation and just before the launch, so the log access time at 1404
-        ' is compared against the start of this run.
+        ' Taken after the confirmation and just before the launch, so the log access time checked
+        ' below is compared against the start of this run.
         vsaved_at = Now
 
         ' The elapsed-time counter starts at zero for each run, and the progress timer runs only
@@ -583,7 +583,7 @@ Public Class start
 
             .ShowNewFolderButton = False
             Try
-                .RootFolder = CType(CInt(.RootFolder = Environment.SpecialFolder.MyComputer), Environment.SpecialFolder)
+                .RootFolder = Environment.SpecialFolder.Desktop
                 .SelectedPath = restore_directory.Text
             Catch ex As Exception
 
@@ -736,14 +736,12 @@ Public Class start
                 ' Only an existing directory is accepted; restore never creates the store. In
                 ' clipboard mode this check is skipped.
                 If System.IO.Directory.Exists(vverzeichnis_restore) = False Then
-                    If System.IO.Directory.Exists(vverzeichnis_restore) = False Then
-                        If Allgemein.vlanguage = "de" Then
-                            vgrp.status("Das Verzeichnis '" & vverzeichnis_restore & "' ist nicht vorhanden.", True)
-                        Else
-                            vgrp.status("The directory '" & vverzeichnis_restore & "' does not exist.", True)
-                        End If
-                        Exit Sub
+                    If Allgemein.vlanguage = "de" Then
+                        vgrp.status("Das Verzeichnis '" & vverzeichnis_restore & "' ist nicht vorhanden.", True)
+                    Else
+                        vgrp.status("The directory '" & vverzeichnis_restore & "' does not exist.", True)
                     End If
+                    Exit Sub
                 End If
             End If
         Catch ex As Exception
