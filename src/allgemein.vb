@@ -292,18 +292,18 @@ Ende:
 
     ' Backup-Verzeichnis erzeugen
     '-----------------------------
-    Dim v0 As String
-    v0 = IO.Directory.GetParent(vverzeichnis).ToString
+    Dim vverzeichnis_basis As String
+    vverzeichnis_basis = IO.Directory.GetParent(vverzeichnis).ToString
     Try
-      v0 = IO.Directory.GetParent(v0).ToString
+      vverzeichnis_basis = IO.Directory.GetParent(vverzeichnis_basis).ToString
     Catch ex As Exception
-      v0 = IO.Directory.GetParent(vverzeichnis).ToString
+      vverzeichnis_basis = IO.Directory.GetParent(vverzeichnis).ToString
     End Try
     ' A drive root such as "D:\" already ends in a backslash, so one is added only when missing.
-    If Right(v0, 1) <> "\" Then
-      v0 = v0 + "\"
+    If Right(vverzeichnis_basis, 1) <> "\" Then
+      vverzeichnis_basis = vverzeichnis_basis + "\"
     End If
-    f.backup_directory.Text = v0 + vusername
+    f.backup_directory.Text = vverzeichnis_basis + vusername
 
     ' Rückgabewert
     '--------------
