@@ -221,17 +221,17 @@ Public Class Class_usmt_gui
     ''' </summary>
     Function programm_restore_exists() As Boolean
         Dim xpfad = vverzeichnis
-        Dim xscanstate As String
+        Dim xloadstate As String
         If f.restore_x86.Checked = True Then
             xpfad = xpfad & "x86\"
         Else
             xpfad = xpfad & "amd64\"
         End If
-        xscanstate = xpfad & "loadstate.exe"
+        xloadstate = xpfad & "loadstate.exe"
         Try
             ' If the check throws, the tool counts as not installed instead of the error being
             ' passed on.
-            programm_restore_exists = class_h_file.exists(xscanstate)
+            programm_restore_exists = class_h_file.exists(xloadstate)
         Catch ex As Exception
             programm_restore_exists = False
         End Try

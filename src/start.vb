@@ -650,8 +650,8 @@ Public Class start
     End Sub
 
     Private Sub restore(ByVal xclipboard As Boolean)
-        ' xclipboard=true  Backup in Zwischenablage
-        ' xclipboard=false Backup in Verzeichnis
+        ' xclipboard=true  Restore in Zwischenablage
+        ' xclipboard=false Restore aus Verzeichnis
         Dim vgrp As USMT_GUI.Class_usmt_gui = New USMT_GUI.Class_usmt_gui
         vgrp.status("", False)
 
